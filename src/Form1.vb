@@ -18,7 +18,7 @@ Public Class Form1
     Dim dt As New DataTable
     Sub llenar()
         Dim sql As String
-        cn.ConnectionString = "provider=Microsoft.ACE.OLEDB.12.0;Data Source=G:\progamacion orientadad a objetos\codigo para proyetro\prueba.xlsx; " & _
+        cn.ConnectionString = "provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & My.Settings.RutaExcel & "; " & _
             "extended properties=Excel 12.0;"
         sql = "select * from [Hoja1$]"
 
