@@ -38,6 +38,7 @@ Public Class Form1
         Dim registros As Integer
     
         cn.Open()
+        Try
 
         cm.Connection = cn
         cm.CommandText = "insert into [Hoja1$]values (?,?)"
@@ -55,7 +56,9 @@ Public Class Form1
         ListView1.Items.Add(TextBox1.Text)
         ListView1.Items(registros).SubItems.Add(TextBox2.Text)
 
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
 
         
     End Sub

@@ -10,7 +10,9 @@ Namespace Global.System.Data.OleDb
         Public Property ConnectionString As String
         Friend Libro As XLWorkbook
 
+        ' As the real connection does, it refuses to open again while it is open.
         Public Sub Open()
+            If Libro IsNot Nothing Then Throw New InvalidOperationException("The connection is already open.")
             Libro = New XLWorkbook(Regex.Match(ConnectionString, "Data Source=([^;]*)", RegexOptions.IgnoreCase).Groups(1).Value.Trim())
         End Sub
 

@@ -59,6 +59,21 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Button1CierraLaConexionCuandoFallaElAlta()
+        EscribirLibro("Yesterday", "The Beatles")
+        Using f = Abrir()
+            f.Controls("TextBox1").Text = "Imagine"
+            f.Controls("TextBox2").Text = "John Lennon"
+            ' With the workbook locked the insert fails; once it is free the next click must work.
+            Using bloqueo = File.Open("prueba.xlsx", FileMode.Open, FileAccess.Read, FileShare.Read)
+                Assert.ThrowsAny(Of IOException)(Sub() CType(f.Controls("Button1"), Button).PerformClick())
+            End Using
+            CType(f.Controls("Button1"), Button).PerformClick()
+            Assert.Equal({"Yesterday | The Beatles", "Imagine | John Lennon"}, Lista(f))
+        End Using
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.CurrentDirectory = anterior
         Directory.Delete(carpeta, True)
