@@ -44,7 +44,7 @@ Namespace Global.System.Data.OleDb
         Public Sub ExecuteNonQuery()
             Dim fila = Connection.Hoja(CommandText).LastRowUsed().RowBelow()
             For i = 0 To Parameters.Count - 1
-                fila.Cell(i + 1).Value = Parameters(i)
+                fila.Cell(i + 1).SetValue(Parameters(i))
             Next
             Connection.Libro.Save()
         End Sub

@@ -46,12 +46,12 @@ Public Class Form1Tests
     Public Sub Button1AgregaAlFinalDeLaListaYDelLibro()
         EscribirLibro("Yesterday", "The Beatles")
         Using f = Abrir()
-            For Each par In {({"Imagine", "John Lennon"}), ({"Vivir así", "Sin Bandera"})}
+            For Each par In {({"Imagine", "John Lennon"}), ({"Vivir así", "Sin Bandera"}), ({"7/11", "Beyoncé"})}
                 f.Controls("TextBox1").Text = par(0)
                 f.Controls("TextBox2").Text = par(1)
                 CType(f.Controls("Button1"), Button).PerformClick()
             Next
-            Dim esperada = {"Yesterday | The Beatles", "Imagine | John Lennon", "Vivir así | Sin Bandera"}
+            Dim esperada = {"Yesterday | The Beatles", "Imagine | John Lennon", "Vivir así | Sin Bandera", "7/11 | Beyoncé"}
             Assert.Equal(esperada, Lista(f))
             Using otra = Abrir()
                 Assert.Equal(esperada, Lista(otra))
